@@ -56,6 +56,8 @@ Public Class Main
             rtb.Text = "Welcome To Sam Porter's Ping DNS Program."
             rtb.AppendText(vbCrLf)
 
+            Dim pingResult As Boolean = True
+
             For Each netInterface As NetworkInterface In nics
                 ' Only adapters that are Up are searched for DNS servers.
                 If netInterface.OperationalStatus = OperationalStatus.Up Then
@@ -71,9 +73,13 @@ Public Class Main
                             rtb.AppendText(vbCrLf)
                             rtb.AppendText("ping " & dnsIP.ToString())
                             rtb.AppendText(vbCrLf)
-                            ' An exception from any ping ends the loop in the empty Catch, so
-                            ' servers after it are not listed.
-                            My.Computer.Network.Ping(dnsIP.ToString())
+                            ' A server that does not answer, or whose ping throws, fails the run;
+                            ' the servers after it are still pinged.
+                            Try
+                                If Not My.Computer.Network.Ping(dnsIP.ToString()) Then pingResult = False
+                            Catch ex As Exception
+                                pingResult = False
+                            End Try
 
                         End If
                     Next
@@ -83,10 +89,16 @@ Public Class Main
             Next
 
             rtb.AppendText(vbCrLf)
-            rtb.AppendText("Ping was successful!")
+
+            If pingResult Then
+                rtb.AppendText("Ping was successful!")
+            Else
+                rtb.AppendText("Ping failed!")
+            End If
 
         Catch ex As Exception
-
+            rtb.AppendText(vbCrLf)
+            rtb.AppendText("Ping failed!")
         End Try
 
     End Sub

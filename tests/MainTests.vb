@@ -58,6 +58,14 @@ Public Class MainTests
         Assert.Contains("ping 127.0.0.2", text)
         Assert.DoesNotContain("fe80", text)
         Assert.EndsWith("Ping was successful!", text)
+        ' With echo requests ignored inside the namespace, no server answers.
+        IO.File.WriteAllText("/proc/sys/net/ipv4/icmp_echo_ignore_all", "1")
+        Try
+            CType(Find("btncompdns"), Button).PerformClick()
+        Finally
+            IO.File.WriteAllText("/proc/sys/net/ipv4/icmp_echo_ignore_all", "0")
+        End Try
+        Assert.Matches("ping 127\.0\.0\.2\s+Ping failed!$", Find("rtb").Text)
     End Sub
 
 End Class
